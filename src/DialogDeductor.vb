@@ -36,14 +36,14 @@ Public Class DialogDeductor
             Exit Function
         End If
 
-        If Lorrovex_CheckTAN(TxtTan.Text) = False Then
+        If Sko_CheckTAN(TxtTan.Text) = False Then
             MsgBox("Please check TAN.", MsgBoxStyle.Critical)
             TxtTan.Focus()
             ValidateDeductor = False
             Exit Function
         End If
 
-        If Lorrovex_CheckPAN(TxtPan.Text) = False Then
+        If Sko_CheckPAN(TxtPan.Text) = False Then
             MsgBox("Please check PAN.", MsgBoxStyle.Critical)
             TxtPan.Focus()
             ValidateDeductor = False
@@ -65,7 +65,7 @@ Public Class DialogDeductor
         End If
 
 
-        If Lorrovex_CheckPIN(TxtPin.Text) = False Then
+        If Sko_CheckPIN(TxtPin.Text) = False Then
             MsgBox("Please check PIN.", MsgBoxStyle.Critical)
             TxtPin.Focus()
             ValidateDeductor = False
