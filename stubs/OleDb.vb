@@ -45,7 +45,7 @@ Namespace Global.System.Data.OleDb
             If Sqlite.State <> ConnectionState.Open Then Open()
             If IsExcel Then
                 For Each sheet As Match In Regex.Matches(sql, "\[([^\]$]+)\$([A-Z]+):([A-Z]+)\]", RegexOptions.IgnoreCase)
-                    LoadSheet(sheet.Groups(1).Value, sheet.Groups(2).Value, sheet.Groups(3).Value, sheet.Value)
+                    LoadSheet(sheet.Groups(1).Value, sheet.Groups(2).Value, sheet.Groups(3).Value, sheet.Value.Trim("["c, "]"c))
                 Next
             End If
             Return New SqliteCommand(ToSqliteDialect(sql), Sqlite)
