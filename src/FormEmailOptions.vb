@@ -65,10 +65,6 @@ Public Class FormEmailOptions
 
                 Dim counter As Integer
                 For counter = 0 To DataTable_Deductee.Rows.Count - 1
-                    ' Email_Sent is cleared for every row before the send test below. In test mode
-                    ' it stays blank, because only a successful live send stamps it.
-                    DataTable_Deductee.Rows(counter).Item("Email_Sent") = ""
-
                     ' With "all emails" ticked, the address and sent-status filter is bypassed for
                     ' every row.
                     If (CheckBoxAllEmails.Checked = True) Or (DataTable_Deductee.Rows(counter).Item("Email_Address").ToString <> "" AndAlso DataTable_Deductee.Rows(counter).Item("Email_Sent").ToString = "") Then
@@ -82,6 +78,9 @@ Public Class FormEmailOptions
                         sBody = Replace(sBody, "<drariZaLink>", strtest)
 
                         If CheckBoxLive.Checked = True Then
+                            ' Email_Sent is cleared only on a row that is sent live, and only a
+                            ' successful send stamps it again; test mode leaves the stamps alone.
+                            DataTable_Deductee.Rows(counter).Item("Email_Sent") = ""
                             ' Outlook is checked first, so when it is ticked the credentials
                             ' setting is ignored.
                             If (cbMSOutlook.Checked = False) Then
@@ -209,8 +208,8 @@ Public Class FormEmailOptions
     Private Sub btnTestSendMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestSendMail.Click
 
         Dim count As Integer = 0
-        ' The condition stops after one pass, so only row 0 is tried. If row 0 has no address,
-        ' nothing is sent and no message is shown.
+        ' Goes on through the rows to the first one with an address; with none, nothing is sent
+        ' and no message is shown.
         Do
             If DataTable_Deductee.Rows(count).Item("Email_Address").ToString <> "" Then
                 Dim strtest As String = "<a href=" & """" & DataTable_Deductee.Rows(0).Item("MITRString1").ToString & DataTable_Deductee.Rows(0).Item("MITRString2").ToString & DataTable_Deductee.Rows(0).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
@@ -240,7 +239,7 @@ Public Class FormEmailOptions
             End If
 
             count += 1
-        Loop While count <= 0
+        Loop While count < DataTable_Deductee.Rows.Count
 
 
     End Sub
@@ -280,10 +279,8 @@ Public Class FormEmailOptions
             message.Body = str1
 
 
-            ' Pickup delivery writes the message into the IIS pickup folder instead of connecting
-            ' to a server, so the server and port arguments do not route it. True means the file
-            ' was written, not that the mail was delivered.
-            smtp.DeliveryMethod = SmtpDeliveryMethod.PickupDirectoryFromIis
+            ' An empty or non-numeric port makes CInt throw, and False is returned.
+            smtp.Port = CInt(SMTPServerPort)
             smtp.Send(message)
             sendSMTPMAil = True
 
