@@ -31,3 +31,42 @@ Public Class DatabaseTests
         Assert.Equal(66, DataTable_Deductee.Columns.Count)
     End Sub
 End Class
+
+Public Class DatabaseRuleTests
+    Public Sub New()
+        UseProgramFolder()
+    End Sub
+
+    <Fact>
+    Public Sub TanPanAndPinChecks()
+        Assert.True(Sko_CheckTAN("MUMA12345B"))
+        Assert.False(Sko_CheckTAN("muma12345b"))
+        Assert.True(Sko_CheckPAN("ABCPE1234F"))
+        Assert.False(Sko_CheckPAN("ABCXE1234F"))
+        Assert.True(Sko_CheckPIN("400001"))
+        Assert.False(Sko_CheckPIN("40001"))
+    End Sub
+
+    <Fact>
+    Public Sub MaxKeyPagingAndColumnsOfDb1()
+        Dim file As String = NewPath(".tdb")
+        CreateDb(file)
+        SelectDb(file)
+        Assert.Equal(0, GetmaxPublicKey("ID", "DB1"))
+        Import(Employees)
+        Assert.Equal(3, GetmaxPublicKey("ID", "DB1"))
+        Dim pageSize As Integer = gRecordsPerPage
+        gRecordsPerPage = 2
+        Try
+            Assert.Equal({"Meera Iyer"}, GetData("Select * from DB1 order by ID", True, 1).Rows.Cast(Of DataRow)().Select(Function(r) r("Full_Name")))
+            Assert.Equal(3, GetData("Select * from DB1", False, 1).Rows.Count)
+        Finally
+            gRecordsPerPage = pageSize
+        End Try
+        Dim format As String() = CType(ReadMapFile(gXLFilePath, "DB1", True), String())
+        Assert.StartsWith("Employee_Serial_Number,Full_Name,Email_Address,", GetTableCoumnNames(format, "DB1"))
+        Assert.Equal(61, StoreDataSizeDeductee.Length)
+        Assert.Equal(1, ExecuteSQL("Delete from DB1 where ID = 2"))
+        Assert.Equal(2, GetData("Select * from DB1").Rows.Count)
+    End Sub
+End Class

@@ -176,15 +176,8 @@ Public Class EmailTests
     <Fact>
     Public Sub WhatIsThisLinksExplainAndOutlookUnticksCredentials()
         Dim form As FormEmailOptions = Options()
-        Dim said As New List(Of String)
-        For Each label As LinkLabel In {form.LinkLabelWhat, form.LinkLabel1}
-            Using answers As New ModalAnswers()
-                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {New LinkLabelLinkClickedEventArgs(label.Links(0))})
-                said.AddRange(answers.Messages)
-            End Using
-        Next
-        Assert.StartsWith("If you are ready to start sending the emails", said(0))
-        Assert.StartsWith("If you wish to send a BCC Email", said(1))
+        Assert.StartsWith("If you are ready to start sending the emails", ClickLink(form.LinkLabelWhat).Single())
+        Assert.StartsWith("If you wish to send a BCC Email", ClickLink(form.LinkLabel1).Single())
         form.CheckBoxSMPTPServerCredentials.Checked = True
         form.cbMSOutlook.Checked = True
         Assert.False(form.CheckBoxSMPTPServerCredentials.Checked)

@@ -13,4 +13,24 @@ Public Class StartTests
         Assert.True(Directory.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")))
         form.Close()
     End Sub
+
+    <Fact>
+    Public Sub DownloadTemplateCopiesItIntoData()
+        Dim before As String() = Directory.GetFiles(gAppDataPath)
+        Try
+            ClickLink(Program.LinkLabel1)
+        Catch opening As Reflection.TargetInvocationException When TypeOf opening.InnerException Is ComponentModel.Win32Exception
+            ' With no desktop opener, Mono cannot hand the copy on to a spreadsheet program.
+        End Try
+        Dim copy As String = Directory.GetFiles(gAppDataPath).Except(before).Single()
+        Assert.Matches("^\d+\.xlsx$", Path.GetFileName(copy))
+        Assert.Equal(File.ReadAllBytes(gExcelTemplate), File.ReadAllBytes(copy))
+        Dim template As String = gExcelTemplate
+        gExcelTemplate = template & ".missing"
+        Try
+            Assert.Equal({"Excel File Template not found"}, ClickLink(Program.LinkLabel1))
+        Finally
+            gExcelTemplate = template
+        End Try
+    End Sub
 End Class

@@ -1,6 +1,6 @@
 ''' <summary>The program's steps as a user takes them, with the modal windows answered.</summary>
 Friend Module Steps
-    Public ReadOnly Employees As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "Employees.xlsx")
+    Public ReadOnly Employees As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "samples", "Employees.xlsx")
 
     ''' <summary>Form1's default instance, the one that ModuleMain's file dialogs and progress label belong to.</summary>
     Public ReadOnly Property Program As Form1
@@ -28,6 +28,14 @@ Friend Module Steps
         Dim folder As String = Path.Combine(Path.GetTempPath(), "drariZa-tests")
         Directory.CreateDirectory(folder)
         Return Path.Combine(folder, Guid.NewGuid().ToString("N") & extension)
+    End Function
+
+    ''' <summary>Clicks a link label, answering what it opens; returns the messages shown.</summary>
+    Public Function ClickLink(ByVal label As LinkLabel, Optional ByVal fileName As String = Nothing) As List(Of String)
+        Using answers As New ModalAnswers(fileName)
+            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {New LinkLabelLinkClickedEventArgs(label.Links(0))})
+            Return answers.Messages
+        End Using
     End Function
 
     ''' <summary>Step 2, Create a new DB: types a deductor into DialogDeductor and saves it as file.</summary>
