@@ -11,7 +11,7 @@ Public Class EmailTests
     End Sub
 
     ''' <summary>FormEmailOptions as the user fills it in: the sender, and the SMTP server at the listener.</summary>
-    Private Function Options() As FormEmailOptions
+    Private Function Options(Optional ByVal live As Boolean = False) As FormEmailOptions
         Dim form As New FormEmailOptions()
         form.Show()
         form.TxtEmailName.Text = "Payroll"
@@ -19,6 +19,7 @@ Public Class EmailTests
         form.TxtEmailSubject.Text = "Your tax filing link"
         form.TxtIP.Text = "127.0.0.1"
         form.TxtPort.Text = Smtp.Port.ToString()
+        form.CheckBoxLive.Checked = live
         Return form
     End Function
 
@@ -93,8 +94,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub OkLiveSendsToEachEmployeeWithTheBccStampsThemAndSkipsThemNextTime()
-        Dim form As FormEmailOptions = Options()
-        form.CheckBoxLive.Checked = True
+        Dim form As FormEmailOptions = Options(live:=True)
         form.txtCCAddress.Text = "audit@example.com"
         Click(form.OK_Button)
         Assert.Equal({"vikram@example.com audit@example.com", "meera@example.com audit@example.com"},
@@ -104,13 +104,11 @@ Public Class EmailTests
         Assert.Equal("", sent(0))
         Assert.True(IsDate(sent(1)) AndAlso IsDate(sent(2)))
 
-        form = Options()
-        form.CheckBoxLive.Checked = True
+        form = Options(live:=True)
         Click(form.OK_Button)
         Assert.Equal(2, Smtp.Messages.Count)
 
-        form = Options()
-        form.CheckBoxLive.Checked = True
+        form = Options(live:=True)
         form.CheckBoxAllEmails.Checked = True
         Click(form.OK_Button)
         Assert.Equal(4, Smtp.Messages.Count)
@@ -118,8 +116,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub OkInTestModeLeavesTheStampsOfALiveRun()
-        Dim form As FormEmailOptions = Options()
-        form.CheckBoxLive.Checked = True
+        Dim form As FormEmailOptions = Options(live:=True)
         Click(form.OK_Button)
         Dim sent As String() = Stamps()
         form = Options()
@@ -132,8 +129,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub OkLiveWithCredentialsLogsInForEachEmployee()
-        Dim form As FormEmailOptions = Options()
-        form.CheckBoxLive.Checked = True
+        Dim form As FormEmailOptions = Options(live:=True)
         form.CheckBoxSMPTPServerCredentials.Checked = True
         form.txtUserName.Text = "payroll-user"
         Click(form.OK_Button)
@@ -143,8 +139,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub OkLiveByOutlookWritesAMessageForEachEmployee()
-        Dim form As FormEmailOptions = Options()
-        form.CheckBoxLive.Checked = True
+        Dim form As FormEmailOptions = Options(live:=True)
         form.cbMSOutlook.Checked = True
         form.txtCCAddress.Text = "audit@example.com"
         Click(form.OK_Button)
