@@ -29,6 +29,9 @@ Public Class DatabaseTests
         Assert.Equal("Selected File: " & Path.GetFileName(file), Program.LabelFileName.Text)
         Assert.Equal("DB1", DataTable_Deductee.TableName)
         Assert.Equal(66, DataTable_Deductee.Columns.Count)
+        SelectDb(Nothing)
+        Assert.Equal(file, gActiveDeductorFile)
+        Assert.Equal("Selected File: " & Path.GetFileName(file), Program.LabelFileName.Text)
     End Sub
 End Class
 
