@@ -16,10 +16,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub DownloadTemplateCopiesItIntoData()
-        Dim form As Form1 = Program
         Dim before As String() = Directory.GetFiles(gAppDataPath)
         Try
-            ClickLink(form.LinkLabel1)
+            ClickLink(Program.LinkLabel1)
         Catch opening As Reflection.TargetInvocationException When TypeOf opening.InnerException Is ComponentModel.Win32Exception
             ' With no desktop opener, Mono cannot hand the copy on to a spreadsheet program.
         End Try

@@ -22,6 +22,7 @@ Friend Module Steps
         gFormatDatabaseFile = gAppFormatPath & "TaxFiling_LinkDB_Blank.tdb"
         gExcelTemplate = gAppFormatPath & "Data_Template.xlsx"
         gXLFilePath = gAppFormatPath & "ImportXL.inf"
+        Program.Refresh() ' Form1 opens first, as when the program starts, and its Load makes the Data folder.
     End Sub
 
     Public Function NewPath(ByVal extension As String) As String
