@@ -17,11 +17,7 @@ Public Class StartTests
     <Fact>
     Public Sub DownloadTemplateCopiesItIntoData()
         Dim before As String() = Directory.GetFiles(gAppDataPath)
-        Try
-            ClickLink(Program.LinkLabel1)
-        Catch opening As Reflection.TargetInvocationException When TypeOf opening.InnerException Is ComponentModel.Win32Exception
-            ' With no desktop opener, Mono cannot hand the copy on to a spreadsheet program.
-        End Try
+        ClickLink(Program.LinkLabel1)
         Dim copy As String = Directory.GetFiles(gAppDataPath).Except(before).Single()
         Assert.Matches("^\d+\.xlsx$", Path.GetFileName(copy))
         Assert.Equal(File.ReadAllBytes(gExcelTemplate), File.ReadAllBytes(copy))
