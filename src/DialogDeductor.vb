@@ -150,18 +150,18 @@ Public Class DialogDeductor
         Return True
     End Function
     Private Sub LoadValues()
-        TxtTan.Text = DataTableTemp_Deductor.Rows(0).Item(1)
-        TxtPan.Text = DataTableTemp_Deductor.Rows(0).Item(2)
-        TxtDeductor.Text = DataTableTemp_Deductor.Rows(0).Item(3)
+        TxtTan.Text = DataTableTemp_Deductor.Rows(0).Item(0)
+        TxtPan.Text = DataTableTemp_Deductor.Rows(0).Item(1)
+        TxtDeductor.Text = DataTableTemp_Deductor.Rows(0).Item(2)
 
-        TxtAdd1.Text = DataTableTemp_Deductor.Rows(0).Item(6)
-        TxtAdd2.Text = DataTableTemp_Deductor.Rows(0).Item(7)
-        TxtAdd3.Text = DataTableTemp_Deductor.Rows(0).Item(8)
-        TxtAdd4.Text = DataTableTemp_Deductor.Rows(0).Item(9)
-        TxtCity.Text = DataTableTemp_Deductor.Rows(0).Item(10)
+        TxtAdd1.Text = DataTableTemp_Deductor.Rows(0).Item(5)
+        TxtAdd2.Text = DataTableTemp_Deductor.Rows(0).Item(6)
+        TxtAdd3.Text = DataTableTemp_Deductor.Rows(0).Item(7)
+        TxtAdd4.Text = DataTableTemp_Deductor.Rows(0).Item(8)
+        TxtCity.Text = DataTableTemp_Deductor.Rows(0).Item(9)
         ' Inverse of the +1 used when saving the state.
-        CmbState.SelectedIndex = Val(DataTableTemp_Deductor.Rows(0).Item(11)) - 1
-        TxtPin.Text = DataTableTemp_Deductor.Rows(0).Item(12)
+        CmbState.SelectedIndex = Val(DataTableTemp_Deductor.Rows(0).Item(10)) - 1
+        TxtPin.Text = DataTableTemp_Deductor.Rows(0).Item(11)
     End Sub
 
     Private Sub DialogDeductor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

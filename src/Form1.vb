@@ -122,7 +122,7 @@ Public Class Form1
         strWorksheetCheck = DBFilenameOnly
 
 
-        Dim query As String = "[drariZa$A:BI] where [Employee_Serial_Number] <> '' or [Employee_Serial_Number] IS NOT NULL"
+        Dim query As String = "[drariZa$A:BI] where [Employee_Serial_Number] <> '' and [Employee_Serial_Number] IS NOT NULL"
 
         Dim dt As New DataTable
         Dim da As New OleDbDataAdapter("select * From " & query, xlconection)
@@ -150,8 +150,9 @@ Public Class Form1
         DataSheetId = GetmaxPublicKey("ID", "DB1")
 
         ProgressBar1.Visible = True
-        ' The count is zero-based, so for 10 rows the bar and the label both run from 0 to 9.
-        ProgressBar1.Maximum = dt.Rows.Count - 1
+        ' The count is zero-based, so for 10 rows the bar and the label both run from 0 to 9. A
+        ' sheet with no rows gives 0, as the bar takes no negative maximum.
+        ProgressBar1.Maximum = Math.Max(dt.Rows.Count - 1, 0)
         ' These four columns come after every sheet column, so they fill the last four columns of
         ' each stored row.
         dt.Columns.Add("MITRString1", Type.GetType("System.String"))

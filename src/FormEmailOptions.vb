@@ -6,7 +6,7 @@ Public Class FormEmailOptions
 
     ''' <summary>
     ''' Public fields are read by the caller after the dialog closes. gErrMail holds the most recent
-    ''' failure text from the Outlook and credentials paths.
+    ''' failure text from any of the send paths.
     ''' </summary>
     Public gIsMakeSysLive As Boolean = False
     Public gStartMailing As Boolean = False
@@ -62,6 +62,10 @@ Public Class FormEmailOptions
                 IsbodyHtml = False
                 gStartMailing = True
                 gCCEmailID = txtCCAddress.Text
+                ' The loop lets queued clicks through (DoEvents below), so the buttons are off until
+                ' it ends.
+                OK_Button.Enabled = False
+                btnTestSendMail.Enabled = False
 
                 Dim counter As Integer
                 For counter = 0 To DataTable_Deductee.Rows.Count - 1
@@ -128,6 +132,8 @@ Public Class FormEmailOptions
 
                 MsgBox("Finished sending Emails", MsgBoxStyle.Information)
                 LabelStatus.Visible = False
+                OK_Button.Enabled = True
+                btnTestSendMail.Enabled = True
                 ' Send times reach the employee records only here, after the whole loop. If the
                 ' loop throws partway, none of the stamps are written back.
                 DataAdapter_Deductee.Update(DataTable_Deductee)
@@ -208,9 +214,9 @@ Public Class FormEmailOptions
     Private Sub btnTestSendMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestSendMail.Click
 
         Dim count As Integer = 0
-        ' Goes on through the rows to the first one with an address; with none, nothing is sent
-        ' and no message is shown.
-        Do
+        ' Goes on through the rows to the first one with an address; with none, or no rows at all,
+        ' nothing is sent and the message below says so.
+        Do While count < DataTable_Deductee.Rows.Count
             If DataTable_Deductee.Rows(count).Item("Email_Address").ToString <> "" Then
                 Dim strtest As String = "<a href=" & """" & DataTable_Deductee.Rows(0).Item("MITRString1").ToString & DataTable_Deductee.Rows(0).Item("MITRString2").ToString & DataTable_Deductee.Rows(0).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
                 sBody = Replace(Trim(TxtEmailBody.Text), "<Employee Name>", DataTable_Deductee.Rows(0).Item("Full_Name").ToString)
@@ -239,7 +245,8 @@ Public Class FormEmailOptions
             End If
 
             count += 1
-        Loop While count < DataTable_Deductee.Rows.Count
+        Loop
+        MsgBox("No test mail was sent: no employee has an email address.", MsgBoxStyle.Critical)
 
 
     End Sub
@@ -286,6 +293,7 @@ Public Class FormEmailOptions
 
         Catch
             strErr = Err.Description
+            gErrMail = strErr
             sendSMTPMAil = False
         End Try
 
@@ -314,6 +322,8 @@ Public Class FormEmailOptions
             ' with the message in gErrMail.
             SmtpMail.Port = CInt(SMTPServerPort)
             SmtpMail.Credentials = myCredential
+            ' The user name and password go to the server only inside TLS (STARTTLS).
+            SmtpMail.EnableSsl = True
             SmtpMail.Send(myMessage)
             Return True
         Catch

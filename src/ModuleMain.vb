@@ -68,8 +68,8 @@ Module ModuleMain
         Try
             Dim IsFileThere As Boolean
             Dim FileName As String
-            ' An empty name means the dialog was cancelled, and nothing changes. Any exception
-            ' raised while opening or loading is swallowed here.
+            ' An empty name means the dialog was cancelled, and nothing changes. An exception
+            ' raised while loading is shown, and no DB is left selected.
             FileName = ChooseDallalinTDBTemplate()
             If FileName = "" Then Exit Sub
             IsFileThere = My.Computer.FileSystem.FileExists(FileName)
@@ -79,6 +79,9 @@ Module ModuleMain
                 LoadDB()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            gActiveDeductorFile = ""
+            DataTable_Deductee.TableName = ""
         End Try
     End Sub
 
@@ -88,6 +91,7 @@ Module ModuleMain
         '*******MAKING THE CONNECTION********
         Try
             sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gActiveDeductorFile & ";Persist Security Info=False;OLE DB Services = -1;Jet OLEDB:Database Password='" & DatabasePassword & "'"
+            Con.Close()
             Con = New OleDbConnection(sConStr)
             Con.Open()
         Catch ex As Exception
@@ -352,8 +356,9 @@ Module ModuleMain
     Public Function GetmaxPublicKey(ByVal PublicKeyColumnName As String, ByVal TableName As String) As Integer
         Dim tempTable As DataTable
         tempTable = GetData("Select Max(" & PublicKeyColumnName & ") from " & TableName)
-        ' MAX over an empty table returns NULL, which reads as "", so the first key is then 0.
-        If tempTable.Rows(0).Item(0).ToString = "" Then
+        ' MAX over an empty table returns NULL, which reads as "", so the first key is then 0. A
+        ' failed query, already reported by GetData, gives no row and also 0.
+        If tempTable.Rows.Count = 0 OrElse tempTable.Rows(0).Item(0).ToString = "" Then
             Return 0
         Else
             Return CInt(tempTable.Rows(0).Item(0))
@@ -396,8 +401,8 @@ Module ModuleMain
             Dim ErrorText As String = "Error at getdata: '" & vbCr & vbLf & vbCr & vbLf & _
             "' 'Query: ['" & sSQL & "']"
             Dim EmptyTable As New DataTable
-            ' On failure it returns an empty table without any message, so callers see the same
-            ' result as for a query with no rows.
+            ' On failure the error is shown, and an empty table is returned.
+            MsgBox(exp.Message, MsgBoxStyle.Critical)
             Return EmptyTable
         End Try
     End Function
@@ -431,6 +436,7 @@ Module ModuleMain
                 End If
             End If
         Loop
+        MapOut.Close()
         '**************
         Dim FromPart((LoadcolofSub - 1) - 0) As String
         Dim ToPart((LoadcolofSub - 1) - 0) As String
@@ -459,6 +465,7 @@ Module ModuleMain
         Dim cmd As New OleDbCommand(sQL, Con)
         Dim reader As OleDbDataReader = cmd.ExecuteReader
         tempColumnSchema = reader.GetSchemaTable
+        reader.Close()
         Select TableName
             Case "DB1"
                 ' Types come from DataTable_Deductee, so LoadDB must have run first.

@@ -40,6 +40,10 @@ Namespace Global.System.Data.OleDb
             Sqlite.Open()
         End Sub
 
+        Public Sub Close()
+            Sqlite.Close()
+        End Sub
+
         ''' <summary>The given SQL as a SQLite command; opens the connection and loads the sheets it names.</summary>
         Friend Function Prepare(ByVal sql As String) As SqliteCommand
             If Sqlite.State <> ConnectionState.Open Then Open()
@@ -156,6 +160,10 @@ Namespace Global.System.Data.OleDb
         Public Function GetSchemaTable() As DataTable
             Return Reader.GetSchemaTable()
         End Function
+
+        Public Sub Close()
+            Reader.Close()
+        End Sub
     End Class
 
     Public Class OleDbRowUpdatingEventArgs

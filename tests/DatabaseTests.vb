@@ -32,6 +32,12 @@ Public Class DatabaseTests
         SelectDb(Nothing)
         Assert.Equal(file, gActiveDeductorFile)
         Assert.Equal("Selected File: " & Path.GetFileName(file), Program.LabelFileName.Text)
+
+        Dim empty As String = NewPath(".tdb")
+        IO.File.WriteAllText(empty, "")
+        Assert.Contains("no such table: DB1", SelectDb(empty).Single())
+        Assert.Equal("Selected File: ", Program.LabelFileName.Text)
+        Assert.Equal({"Please select a DB from Step 2 above before continuing."}, Import(Employees))
     End Sub
 End Class
 
@@ -56,6 +62,10 @@ Public Class DatabaseRuleTests
         CreateDb(file)
         SelectDb(file)
         Assert.Equal(0, GetmaxPublicKey("ID", "DB1"))
+        Using answers As New ModalAnswers()
+            Assert.Equal(0, GetmaxPublicKey("ID", "Employees"))
+            Assert.Contains("no such table: Employees", answers.Messages.Single())
+        End Using
         Import(Employees)
         Assert.Equal(3, GetmaxPublicKey("ID", "DB1"))
         Dim pageSize As Integer = gRecordsPerPage

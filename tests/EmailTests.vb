@@ -52,13 +52,14 @@ Public Class EmailTests
     End Sub
 
     <Fact>
-    Public Sub SendTestMailWithCredentialsLogsInToTheServer()
+    Public Sub SendTestMailWithCredentialsLogsInToTheServerOverTls()
         Dim form As FormEmailOptions = Options()
         form.CheckBoxSMPTPServerCredentials.Checked = True
         form.txtUserName.Text = "payroll-user"
         form.txtPwd.Text = "secret"
         Assert.StartsWith("Test mail was sent", Click(form.btnTestSendMail).Single())
         Assert.Equal("payroll-user", Smtp.Messages.Single().User)
+        Assert.True(Smtp.Messages.Single().Secure)
         Assert.Equal({"payroll@example.com"}, Smtp.Messages.Single().Recipients)
     End Sub
 
@@ -71,6 +72,15 @@ Public Class EmailTests
         Assert.StartsWith("To: payroll@example.com", message)
         Assert.Contains("From: Payroll<payroll@example.com>", message)
         Assert.Contains("<a href=""" & Link(0) & """>", message)
+        Assert.Empty(Smtp.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub SendTestMailWithNoEmployeesSaysNoneHasAnAddress()
+        Dim file As String = NewPath(".tdb")
+        CreateDb(file)
+        SelectDb(file)
+        Assert.Equal({"No test mail was sent: no employee has an email address."}, Click(Options().btnTestSendMail))
         Assert.Empty(Smtp.Messages)
     End Sub
 
