@@ -40,7 +40,7 @@ Friend NotInheritable Class SmtpListener
     Private Sub Serve()
         Try
             Do
-                Using client As TcpClient = Listener.AcceptTcpClient(), stream As Stream = client.GetStream()
+                Using client As TcpClient = Listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
                     Dim reader As New IO.StreamReader(stream, Encoding.ASCII)
                     Dim writer As New IO.StreamWriter(stream, Encoding.ASCII) With {.AutoFlush = True, .NewLine = vbCrLf}
                     Dim mail As New Message()
