@@ -114,7 +114,7 @@ Public Class Form1
 
         Dim DT_Deductee As DataTable = Nothing
         Dim xlcon As String = "provider=Microsoft.ACE.OLEDB.12.0;data source=" & sFilePath & ";Extended Properties=Excel 12.0;"
-        Dim xlconection As New OleDbConnection(xlcon)
+        Dim xlConnection As New OleDbConnection(xlcon)
 
         Dim strWorksheetCheck As String = ""
 
@@ -125,7 +125,7 @@ Public Class Form1
         Dim query As String = "[drariZa$A:BI] where [Employee_Serial_Number] <> '' and [Employee_Serial_Number] IS NOT NULL"
 
         Dim dt As New DataTable
-        Dim da As New OleDbDataAdapter("select * From " & query, xlconection)
+        Dim da As New OleDbDataAdapter("select * From " & query, xlConnection)
         da.Fill(dt)
 
         Application.DoEvents()
@@ -136,7 +136,7 @@ Public Class Form1
 
 
         '2. Check Existing DB
-        Dim TableColumnCount As String = GetTableCoumnNames(format, DBFilenameOnly)
+        Dim TableColumnCount As String = GetTableColumnNames(format, DBFilenameOnly)
 
         ' Builds one '^'-delimited string of employer details from the first Deductor row only.
         ' The '^^' puts an empty field between street and town. The Deductor table needs at least
@@ -147,7 +147,7 @@ Public Class Form1
 
         DeductorTAN = sDeductorTAN
         MyCounter = dt.Rows.Count
-        DataSheetId = GetmaxPublicKey("ID", "DB1")
+        DataSheetId = GetMaxPrimaryKey("ID", "DB1")
 
         ProgressBar1.Visible = True
         ' The count is zero-based, so for 10 rows the bar and the label both run from 0 to 9. A
@@ -163,7 +163,7 @@ Public Class Form1
         For MyCounter = 0 To dt.Rows.Count - 1
 
 
-            Dim totLenght As String = dt.Rows.Count.ToString
+            Dim TotalRows As String = dt.Rows.Count.ToString
 
             'Updating the label
             Labelprogress.Text = "Reading: " & MyCounter & " / " & ProgressBar1.Maximum
@@ -173,7 +173,7 @@ Public Class Form1
             System.Windows.Forms.Application.DoEvents()
 
 
-            Dim MitrLink As String = CreatedrariZaLink(CStr(dt.Rows(MyCounter).Item(0)), dt, CStr(sDeductorTAN), CStr(DrariZaString), totLenght)
+            Dim MitrLink As String = CreatedrariZaLink(CStr(dt.Rows(MyCounter).Item(0)), dt, CStr(sDeductorTAN), CStr(DrariZaString), TotalRows)
 
 
             ' The link is split into 255-character pieces. A 600-character link gives characters

@@ -35,7 +35,7 @@ Partial Class FormEmailOptions
         Me.TxtIP = New System.Windows.Forms.MaskedTextBox
         Me.TxtPort = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.CheckBoxSMPTPServerCredentials = New System.Windows.Forms.CheckBox
+        Me.CheckBoxSMTPServerCredentials = New System.Windows.Forms.CheckBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.LinkLabelWhat = New System.Windows.Forms.LinkLabel
         Me.CheckBoxLive = New System.Windows.Forms.CheckBox
@@ -145,7 +145,7 @@ Partial Class FormEmailOptions
         Me.GroupBox2.Controls.Add(Me.TxtIP)
         Me.GroupBox2.Controls.Add(Me.TxtPort)
         Me.GroupBox2.Controls.Add(Me.Label1)
-        Me.GroupBox2.Controls.Add(Me.CheckBoxSMPTPServerCredentials)
+        Me.GroupBox2.Controls.Add(Me.CheckBoxSMTPServerCredentials)
         Me.GroupBox2.Controls.Add(Me.Label2)
         Me.GroupBox2.Location = New System.Drawing.Point(122, 314)
         Me.GroupBox2.Name = "GroupBox2"
@@ -219,15 +219,15 @@ Partial Class FormEmailOptions
         Me.Label1.TabIndex = 5
         Me.Label1.Text = "Port"
         '
-        'CheckBoxSMPTPServerCredentials
+        'CheckBoxSMTPServerCredentials
         '
-        Me.CheckBoxSMPTPServerCredentials.AutoSize = True
-        Me.CheckBoxSMPTPServerCredentials.Location = New System.Drawing.Point(29, 23)
-        Me.CheckBoxSMPTPServerCredentials.Name = "CheckBoxSMPTPServerCredentials"
-        Me.CheckBoxSMPTPServerCredentials.Size = New System.Drawing.Size(338, 17)
-        Me.CheckBoxSMPTPServerCredentials.TabIndex = 17
-        Me.CheckBoxSMPTPServerCredentials.Text = "Use SMTP Server Credentials (for advanced users/Relay Servers)"
-        Me.CheckBoxSMPTPServerCredentials.UseVisualStyleBackColor = True
+        Me.CheckBoxSMTPServerCredentials.AutoSize = True
+        Me.CheckBoxSMTPServerCredentials.Location = New System.Drawing.Point(29, 23)
+        Me.CheckBoxSMTPServerCredentials.Name = "CheckBoxSMTPServerCredentials"
+        Me.CheckBoxSMTPServerCredentials.Size = New System.Drawing.Size(338, 17)
+        Me.CheckBoxSMTPServerCredentials.TabIndex = 17
+        Me.CheckBoxSMTPServerCredentials.Text = "Use SMTP Server Credentials (for advanced users/Relay Servers)"
+        Me.CheckBoxSMTPServerCredentials.UseVisualStyleBackColor = True
         '
         'Label2
         '
@@ -411,7 +411,7 @@ Partial Class FormEmailOptions
 
     End Sub
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents CheckBoxSMPTPServerCredentials As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxSMTPServerCredentials As System.Windows.Forms.CheckBox
     Friend WithEvents TxtEmailBody As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label

@@ -88,7 +88,7 @@ Public Class FormEmailOptions
                             ' Outlook is checked first, so when it is ticked the credentials
                             ' setting is ignored.
                             If (cbMSOutlook.Checked = False) Then
-                                If Me.CheckBoxSMPTPServerCredentials.Checked = False Then
+                                If Me.CheckBoxSMTPServerCredentials.Checked = False Then
                                     sStatus = sendSMTPMAil(TxtEmailAddress.Text, TxtEmailName.Text, DataTable_Deductee.Rows(counter).Item("Email_Address").ToString, DataTable_Deductee.Rows(counter).Item("Full_Name").ToString, TxtEmailSubject.Text, sBody, sAttachment, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
                                 Else
                                     sStatus = SendMailCredentials(TxtEmailAddress.Text, TxtEmailName.Text, DataTable_Deductee.Rows(counter).Item("Email_Address").ToString, DataTable_Deductee.Rows(counter).Item("Full_Name").ToString, TxtEmailSubject.Text, sBody, sAttachment, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
@@ -105,7 +105,7 @@ Public Class FormEmailOptions
 
                         Else 'Send emails to your own ID
                             If (cbMSOutlook.Checked = False) Then
-                                If Me.CheckBoxSMPTPServerCredentials.Checked = False Then
+                                If Me.CheckBoxSMTPServerCredentials.Checked = False Then
 
                                     ' Test mode sends one mail per qualifying row to the sender's
                                     ' own address. Each body is still personalised from that row,
@@ -223,7 +223,7 @@ Public Class FormEmailOptions
                 sBody = Replace(sBody, "<drariZaLink>", strtest)
 
                 If (cbMSOutlook.Checked = False) Then
-                    If Me.CheckBoxSMPTPServerCredentials.Checked = False Then
+                    If Me.CheckBoxSMTPServerCredentials.Checked = False Then
                         ' The SMTP paths address the test mail to the name "Test Mail". The
                         ' Outlook path uses row 0's name instead.
                         sStatus = sendSMTPMAil(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, sBody, sAttachment, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
@@ -354,7 +354,7 @@ Public Class FormEmailOptions
         If cbMSOutlook.Checked = True Then
             ' The exclusion works one way only. Ticking credentials afterwards does not clear
             ' Outlook.
-            Me.CheckBoxSMPTPServerCredentials.Checked = False
+            Me.CheckBoxSMTPServerCredentials.Checked = False
         End If
     End Sub
 End Class

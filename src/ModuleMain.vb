@@ -353,9 +353,9 @@ Module ModuleMain
         End If
     End Function
 
-    Public Function GetmaxPublicKey(ByVal PublicKeyColumnName As String, ByVal TableName As String) As Integer
+    Public Function GetMaxPrimaryKey(ByVal PrimaryKeyColumnName As String, ByVal TableName As String) As Integer
         Dim tempTable As DataTable
-        tempTable = GetData("Select Max(" & PublicKeyColumnName & ") from " & TableName)
+        tempTable = GetData("Select Max(" & PrimaryKeyColumnName & ") from " & TableName)
         ' MAX over an empty table returns NULL, which reads as "", so the first key is then 0. A
         ' failed query, already reported by GetData, gives no row and also 0.
         If tempTable.Rows.Count = 0 OrElse tempTable.Rows(0).Item(0).ToString = "" Then
@@ -456,7 +456,7 @@ Module ModuleMain
 
     End Function
 
-    Public Function GetTableCoumnNames(ByVal ColumnNumbers() As String, ByVal TableName As String) As String
+    Public Function GetTableColumnNames(ByVal ColumnNumbers() As String, ByVal TableName As String) As String
         Dim i As Integer
         Dim tempDTable As DataTable = Nothing
         Dim tempColumnSchema As DataTable = Nothing
@@ -497,7 +497,7 @@ Module ModuleMain
             Case Else
 
         End Select
-        GetTableCoumnNames = ColumnNames
+        GetTableColumnNames = ColumnNames
     End Function
 
     Public Function GetGridColumnValues(ByVal ColumnNumbers() As String, ByVal DTable As DataTable, ByVal RowNumber As Integer, ByVal TableName As DataTable, ByVal ColumnNames As String) As DataRow

@@ -61,13 +61,13 @@ Public Class DatabaseRuleTests
         Dim file As String = NewPath(".tdb")
         CreateDb(file)
         SelectDb(file)
-        Assert.Equal(0, GetmaxPublicKey("ID", "DB1"))
+        Assert.Equal(0, GetMaxPrimaryKey("ID", "DB1"))
         Using answers As New ModalAnswers()
-            Assert.Equal(0, GetmaxPublicKey("ID", "Employees"))
+            Assert.Equal(0, GetMaxPrimaryKey("ID", "Employees"))
             Assert.Contains("no such table: Employees", answers.Messages.Single())
         End Using
         Import(Employees)
-        Assert.Equal(3, GetmaxPublicKey("ID", "DB1"))
+        Assert.Equal(3, GetMaxPrimaryKey("ID", "DB1"))
         Dim pageSize As Integer = gRecordsPerPage
         gRecordsPerPage = 2
         Try
@@ -77,7 +77,7 @@ Public Class DatabaseRuleTests
             gRecordsPerPage = pageSize
         End Try
         Dim format As String() = CType(ReadMapFile(gXLFilePath, "DB1", True), String())
-        Assert.StartsWith("Employee_Serial_Number,Full_Name,Email_Address,", GetTableCoumnNames(format, "DB1"))
+        Assert.StartsWith("Employee_Serial_Number,Full_Name,Email_Address,", GetTableColumnNames(format, "DB1"))
         Assert.Equal(61, StoreDataSizeDeductee.Length)
         Assert.Equal(1, ExecuteSQL("Delete from DB1 where ID = 2"))
         Assert.Equal(2, GetData("Select * from DB1").Rows.Count)

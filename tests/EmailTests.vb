@@ -54,7 +54,7 @@ Public Class EmailTests
     <Fact>
     Public Sub SendTestMailWithCredentialsLogsInToTheServerOverTls()
         Dim form As FormEmailOptions = Options()
-        form.CheckBoxSMPTPServerCredentials.Checked = True
+        form.CheckBoxSMTPServerCredentials.Checked = True
         form.txtUserName.Text = "payroll-user"
         form.txtPwd.Text = "secret"
         Assert.StartsWith("Test mail was sent", Click(form.btnTestSendMail).Single())
@@ -140,7 +140,7 @@ Public Class EmailTests
     <Fact>
     Public Sub OkLiveWithCredentialsLogsInForEachEmployee()
         Dim form As FormEmailOptions = Options(live:=True)
-        form.CheckBoxSMPTPServerCredentials.Checked = True
+        form.CheckBoxSMTPServerCredentials.Checked = True
         form.txtUserName.Text = "payroll-user"
         Click(form.OK_Button)
         Assert.Equal({"vikram@example.com", "meera@example.com"}, Smtp.Messages.Select(Function(m) m.Recipients.Single()))
@@ -183,9 +183,9 @@ Public Class EmailTests
         Dim form As FormEmailOptions = Options()
         Assert.StartsWith("If you are ready to start sending the emails", ClickLink(form.LinkLabelWhat).Single())
         Assert.StartsWith("If you wish to send a BCC Email", ClickLink(form.LinkLabel1).Single())
-        form.CheckBoxSMPTPServerCredentials.Checked = True
+        form.CheckBoxSMTPServerCredentials.Checked = True
         form.cbMSOutlook.Checked = True
-        Assert.False(form.CheckBoxSMPTPServerCredentials.Checked)
+        Assert.False(form.CheckBoxSMTPServerCredentials.Checked)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

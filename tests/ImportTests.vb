@@ -43,7 +43,7 @@ Public Class ImportTests
         CreateDb(file)
         SelectDb(file)
         Assert.Empty(Import(Nothing))
-        Assert.Equal(0, GetmaxPublicKey("ID", "DB1"))
+        Assert.Equal(0, GetMaxPrimaryKey("ID", "DB1"))
     End Sub
 
     <Fact>
