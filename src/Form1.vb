@@ -93,11 +93,11 @@ Public Class Form1
         End If
 
 
-        Dim DBFilenameOnly As String = ""
+        Dim DBTableName As String = ""
 
         Dim MyCounter As Integer = 0
         Dim DB_ID As String = ""
-        Dim DataSheetId As Integer = 0
+        Dim MaxID As Integer = 0
 
         ProgressBar1.Visible = True
 
@@ -116,10 +116,10 @@ Public Class Form1
         Dim xlcon As String = "provider=Microsoft.ACE.OLEDB.12.0;data source=" & sFilePath & ";Extended Properties=Excel 12.0;"
         Dim xlConnection As New OleDbConnection(xlcon)
 
-        Dim strWorksheetCheck As String = ""
+        Dim MapSection As String = ""
 
-        DBFilenameOnly = "DB1"
-        strWorksheetCheck = DBFilenameOnly
+        DBTableName = "DB1"
+        MapSection = DBTableName
 
 
         Dim query As String = "[drariZa$A:BI] where [Employee_Serial_Number] <> '' and [Employee_Serial_Number] IS NOT NULL"
@@ -130,13 +130,13 @@ Public Class Form1
 
         Application.DoEvents()
 
-        Dim format As String() = CType(ReadMapFile(gXLFilePath, strWorksheetCheck, True), String())
+        Dim ColumnNumbers As String() = CType(ReadMapFile(gXLFilePath, MapSection, True), String())
 
-        Dim format2 As String() = CType(ReadMapFile(gXLFilePath, strWorksheetCheck, False), String())
+        Dim FieldNames As String() = CType(ReadMapFile(gXLFilePath, MapSection, False), String())
 
 
         '2. Check Existing DB
-        Dim TableColumnCount As String = GetTableColumnNames(format, DBFilenameOnly)
+        Dim TableColumnNames As String = GetTableColumnNames(ColumnNumbers, DBTableName)
 
         ' Builds one '^'-delimited string of employer details from the first Deductor row only.
         ' The '^^' puts an empty field between street and town. The Deductor table needs at least
@@ -147,7 +147,7 @@ Public Class Form1
 
         DeductorTAN = sDeductorTAN
         MyCounter = dt.Rows.Count
-        DataSheetId = GetMaxPrimaryKey("ID", "DB1")
+        MaxID = GetMaxPrimaryKey("ID", "DB1")
 
         ProgressBar1.Visible = True
         ' The count is zero-based, so for 10 rows the bar and the label both run from 0 to 9. A
@@ -193,7 +193,7 @@ Public Class Form1
             Dim myr As DataRow = DataTable_Deductee.NewRow
             ' New IDs continue from the largest ID already in DB1. If the largest is 40, the first
             ' imported row gets 41, the second 42.
-            myr.Item(0) = MyCounter + DataSheetId + 1
+            myr.Item(0) = MyCounter + MaxID + 1
             For counter As Integer = 0 To dt.Columns.Count - 1
                 ' Columns are copied by position, shifted one to the right past the ID.
                 ' DataTable_Deductee must have the same column order as the sheet plus the four

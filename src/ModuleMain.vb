@@ -85,12 +85,12 @@ Module ModuleMain
         End Try
     End Sub
 
-    Public Sub MakeNewConnection(ByVal gActiveDeductorFile As String, ByVal DatabasePassword As String,
+    Public Sub MakeNewConnection(ByVal DatabaseFile As String, ByVal DatabasePassword As String,
         Optional ByVal isNewDeductor As Boolean = False)
 
         '*******MAKING THE CONNECTION********
         Try
-            sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gActiveDeductorFile & ";Persist Security Info=False;OLE DB Services = -1;Jet OLEDB:Database Password='" & DatabasePassword & "'"
+            sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseFile & ";Persist Security Info=False;OLE DB Services = -1;Jet OLEDB:Database Password='" & DatabasePassword & "'"
             Con.Close()
             Con = New OleDbConnection(sConStr)
             Con.Open()
@@ -407,40 +407,40 @@ Module ModuleMain
         End Try
     End Function
 
-    Public Function ReadMapFile(ByVal MapFileName As String, ByVal HeaderName As String, ByVal GetToValue As Boolean) As Array
+    Public Function ReadMapFile(ByVal MapFileName As String, ByVal HeaderName As String, ByVal GetFromPart As Boolean) As Array
         ' The whole file is upper-cased, so section headers and the returned values are matched
         ' and returned in upper case.
         HeaderName = "[" & UCase(HeaderName) & "]"
         Dim Mapline(100) As String
         Dim MapOut As StreamReader = File.OpenText(MapFileName)
-        Dim LoadcolofSub As Integer = 0
-        Dim whatline As String
+        Dim EntryCount As Integer = 0
+        Dim ThisLine As String
         Dim HeaderFound As Boolean = False
         '***********
         Do While MapOut.Peek() <> -1
-            whatline = UCase(MapOut.ReadLine())
-            If whatline = HeaderName Then HeaderFound = True
+            ThisLine = UCase(MapOut.ReadLine())
+            If ThisLine = HeaderName Then HeaderFound = True
             If HeaderFound Then
                 ' A section ends at the next "[" line, or at a blank line once at least one entry
                 ' is read. At most 101 entries fit.
-                If Mid(whatline, 1, 1) = "[" And whatline <> HeaderName Then
+                If Mid(ThisLine, 1, 1) = "[" And ThisLine <> HeaderName Then
                     HeaderFound = False
                     Exit Do
                 End If
-                If whatline <> HeaderName Then
-                    If LoadcolofSub > 0 Then
-                        If whatline = "" Then Exit Do
+                If ThisLine <> HeaderName Then
+                    If EntryCount > 0 Then
+                        If ThisLine = "" Then Exit Do
                     End If
-                    Mapline(LoadcolofSub) = whatline
-                    LoadcolofSub += 1
+                    Mapline(EntryCount) = ThisLine
+                    EntryCount += 1
                 End If
             End If
         Loop
         MapOut.Close()
         '**************
-        Dim FromPart((LoadcolofSub - 1) - 0) As String
-        Dim ToPart((LoadcolofSub - 1) - 0) As String
-        For i As Integer = 0 To (LoadcolofSub - 1)
+        Dim FromPart((EntryCount - 1) - 0) As String
+        Dim ToPart((EntryCount - 1) - 0) As String
+        For i As Integer = 0 To (EntryCount - 1)
             FromPart(i) = Split(Mapline(i), "=")(0)
             ' Every entry line must contain "=", or index 1 does not exist.
             ToPart(i) = Split(Mapline(i), "=")(1)
@@ -448,7 +448,7 @@ Module ModuleMain
 
         ' True returns the left side of each "=", and False returns the right side. If the section
         ' is missing, both arrays are empty.
-        If GetToValue Then
+        If GetFromPart Then
             Return FromPart
         Else
             Return ToPart
@@ -500,7 +500,7 @@ Module ModuleMain
         GetTableColumnNames = ColumnNames
     End Function
 
-    Public Function GetGridColumnValues(ByVal ColumnNumbers() As String, ByVal DTable As DataTable, ByVal RowNumber As Integer, ByVal TableName As DataTable, ByVal ColumnNames As String) As DataRow
+    Public Function GetGridColumnValues(ByVal ColumnNumbers() As String, ByVal DTable As DataTable, ByVal RowNumber As Integer, ByVal TargetTable As DataTable, ByVal ColumnNames As String) As DataRow
         Dim i As Integer
         Dim DataRow As DataRow = Nothing
         Dim GivenValue As String = ""
@@ -509,7 +509,7 @@ Module ModuleMain
             Dim DataTypes((UBound(ColumnNumbers)) - 0) As String
             ' Only the part of the table name before "_" picks the target table. For example,
             ' "DB1_Import" maps to DB1.
-            Dim TempTableName As String = Split(TableName.TableName, "_")(0)
+            Dim TempTableName As String = Split(TargetTable.TableName, "_")(0)
             Select TempTableName
                 Case "DB1"
                     DataRow = DataTable_Deductee.NewRow
@@ -525,7 +525,7 @@ Module ModuleMain
             For i = 0 To UBound(ColumnNumbers)
                 vals = ""
                 GivenValue = Trim(DTable.Rows(RowNumber)(CInt(ColumnNumbers(i)) - 1).ToString)
-                If Split(TableName.TableName, "_")(0) = "Payment" AndAlso i = 17 Then
+                If Split(TargetTable.TableName, "_")(0) = "Payment" AndAlso i = 17 Then
                     ' A rate given as a fraction is turned into a percentage, so 0.05 becomes
                     ' "5.0000".
                     If Val(GivenValue) < 1 Then
@@ -597,7 +597,7 @@ Module ModuleMain
             ' The column letter comes from Chr(n + 64), so 1 gives A. Only columns A to Z map to a
             ' single letter.
             MsgBox("Importing cannot continue. Please check Row " & RowNumber + 1 & " in Column [" & Chr(ColumnNumbers(i) + 64) & "] " & " - '" & ColumnNameArray(i) & "' with value " & GivenValue & " of your Excel Sheet" & Chr(13) & Chr(10) & "Error Type: " & ex.Message, MsgBoxStyle.Critical)
-            TableName.RejectChanges()
+            TargetTable.RejectChanges()
             ' Callers must treat Nothing as a stop signal, because no row is built for a failed
             ' import.
             Return Nothing
@@ -605,19 +605,19 @@ Module ModuleMain
     End Function
 
 
-    Public Function CreatedrariZaLink(ByVal ID As String, ByVal ThisDataTable As DataTable, ByVal TAN As String, ByVal gdeductorString As String, ByVal CountRow As String) As String
+    Public Function CreatedrariZaLink(ByVal ID As String, ByVal ThisDataTable As DataTable, ByVal TAN As String, ByVal DeductorString As String, ByVal CountRow As String) As String
         Dim i As Integer = 0
         Dim charChr As String = ""
         Dim strCHR As String = ""
         Dim fromHex64string As String = ""
         Dim ssha As String = ""
-        Dim Base64String As String = ""
+        Dim LinkQuery As String = ""
         Dim LinkString As String = ""
         ' Quotes in ID are doubled so the value stays inside the filter literal. ID must match a
         ' row, or index 0 below fails.
         Dim MyDataRow_Deductee() As DataRow = ThisDataTable.Select("Employee_Serial_Number='" & Replace(ID, "'", "''") & "'")
-        Dim HexString As String = ""
-        Dim CompStringE As String
+        Dim RowString As String = ""
+        Dim Payload As String
         '***
         Dim bytes As Byte()
         Dim byteCount As Int32
@@ -626,22 +626,22 @@ Module ModuleMain
         ' Takes the first 61 columns in table order, each followed by "^". Reordering the columns
         ' changes the payload.
         For i = 0 To 60
-            HexString += Trim(MyDataRow_Deductee(0)(i).ToString) & "^"
+            RowString += Trim(MyDataRow_Deductee(0)(i).ToString) & "^"
         Next
 
-        CompStringE = HexString & gdeductorString
+        Payload = RowString & DeductorString
 
         ' The payload carries the global DeductorTAN, while the RID parameter carries the TAN
         ' argument.
-        CompStringE += "ELINK-" & My.Application.Info.Version.ToString & "^" & DeductorTAN & "^" & CountRow & "^"
+        Payload += "ELINK-" & My.Application.Info.Version.ToString & "^" & DeductorTAN & "^" & CountRow & "^"
         '****************************
 
-        byteCount = Len(CompStringE)
+        byteCount = Len(Payload)
         ReDim bytes(byteCount)
         ' ASCII encoding turns every non-ASCII character into "?" before the Base64 step.
-        bytes = System.Text.Encoding.ASCII.GetBytes(CompStringE)
-        Base64String = "?RID=" & Trim(TAN) & "&Input=" & Convert.ToBase64String(bytes)
-        LinkString = "https://drariZa.example/Form16.htm" & Base64String
+        bytes = System.Text.Encoding.ASCII.GetBytes(Payload)
+        LinkQuery = "?RID=" & Trim(TAN) & "&Input=" & Convert.ToBase64String(bytes)
+        LinkString = "https://drariZa.example/Form16.htm" & LinkQuery
 
         Return (LinkString)
     End Function
