@@ -85,7 +85,7 @@ Public Class DialogDeductor
             ' Suggested name drops dots and appends the year, e.g. "A.B Traders" with 2018-19
             ' gives "AB Traders [2018-19]".
             filename = GetFileSaveWhere(New String() _
-                    {"Dallalin TDS Suite" & "  (*.tdb)", "*.tdb"}, gAppDataPath, Replace(TxtDeductor.Text, ".", "") & " [" & ComboBoxYear.Text & "]")
+                    {"Dallalin TDS Suite  (*.tdb)", "*.tdb"}, gAppDataPath, Replace(TxtDeductor.Text, ".", "") & " [" & ComboBoxYear.Text & "]")
 
             If filename = "" Then Return False
 

@@ -30,7 +30,7 @@ Public Class Form1
             Dim TempFilePath As String = My.Computer.FileSystem.GetTempFileName & ".xlsx"
             ' The name comes from the current UTC file time, so each download gets a new copy. The
             ' template itself is never opened for editing.
-            TempFilePath = gAppDataPath & DateAndTime.[Now].ToFileTimeUtc.ToString & ".xlsx"
+            TempFilePath = gAppDataPath & Now.ToFileTimeUtc.ToString & ".xlsx"
 
             My.Computer.FileSystem.CopyFile(gExcelTemplate, TempFilePath, True)
 
@@ -96,23 +96,10 @@ Public Class Form1
         Dim DBTableName As String = ""
 
         Dim MyCounter As Integer = 0
-        Dim DB_ID As String = ""
         Dim MaxID As Integer = 0
 
         ProgressBar1.Visible = True
 
-        Dim Deductee_InitialForm16Match As Integer = 0
-        Dim Deductee_InitialForm16NOTMatch As Integer = 0
-        Dim Deductee_FinalMatch As Integer = 0
-        Dim Deductee_FinalNOTMatch As Integer = 0
-
-        Dim Deductee_Name As String = ""
-
-        Dim Deductee_PAN As String = ""
-
-        Dim AlreadyExists As Integer = 0
-
-        Dim DT_Deductee As DataTable = Nothing
         Dim xlcon As String = "provider=Microsoft.ACE.OLEDB.12.0;data source=" & sFilePath & ";Extended Properties=Excel 12.0;"
         Dim xlConnection As New OleDbConnection(xlcon)
 
@@ -132,22 +119,19 @@ Public Class Form1
 
         Dim ColumnNumbers As String() = CType(ReadMapFile(gXLFilePath, MapSection, True), String())
 
-        Dim FieldNames As String() = CType(ReadMapFile(gXLFilePath, MapSection, False), String())
 
-
-        '2. Check Existing DB
-        Dim TableColumnNames As String = GetTableColumnNames(ColumnNumbers, DBTableName)
+        ' Check Existing DB
+        GetTableColumnNames(ColumnNumbers, DBTableName)
 
         ' Builds one '^'-delimited string of employer details from the first Deductor row only.
         ' The '^^' puts an empty field between street and town. The Deductor table needs at least
         ' one row here and in the next query.
-        Dim DrariZaString As Object = GetData("Select '^'+Deductor.NameofDeductorSellerEmployer+'^'+PANNumberofTAN+'^'+Deductor.TANofDeductorSeller+'^'+  Deductor.FlatDoorBlockNo+'^'+  Deductor.NameofpremisesBuildingVillage+'^'+ Deductor.RoadStreetLanePostOffice+'^^'+ Deductor.TownCityDistrict+'^'+Deductor.StateoftheDeductorEmployerSeller+'^'+ CSTR(Deductor.PINoftheDeductorEmployerSeller)+'^'+Deductor.AYear+'^' As drariZaString FROM Deductor;", False, 0).Rows(0).Item(0).ToString
+        Dim DrariZaString As String = GetData("Select '^'+Deductor.NameofDeductorSellerEmployer+'^'+PANNumberofTAN+'^'+Deductor.TANofDeductorSeller+'^'+  Deductor.FlatDoorBlockNo+'^'+  Deductor.NameofpremisesBuildingVillage+'^'+ Deductor.RoadStreetLanePostOffice+'^^'+ Deductor.TownCityDistrict+'^'+Deductor.StateoftheDeductorEmployerSeller+'^'+ CSTR(Deductor.PINoftheDeductorEmployerSeller)+'^'+Deductor.AYear+'^' As drariZaString FROM Deductor;", False, 0).Rows(0).Item(0).ToString
 
         Dim sDeductorTAN As String = GetData("Select Deductor.TANofDeductorSeller FROM Deductor;", False, 0).Rows(0).Item(0).ToString
 
         DeductorTAN = sDeductorTAN
-        MyCounter = dt.Rows.Count
-        MaxID = GetMaxPrimaryKey("ID", "DB1")
+        MaxID = GetMaxPrimaryKey("ID", DBTableName)
 
         ProgressBar1.Visible = True
         ' The count is zero-based, so for 10 rows the bar and the label both run from 0 to 9. A
@@ -155,10 +139,10 @@ Public Class Form1
         ProgressBar1.Maximum = Math.Max(dt.Rows.Count - 1, 0)
         ' These four columns come after every sheet column, so they fill the last four columns of
         ' each stored row.
-        dt.Columns.Add("MITRString1", Type.GetType("System.String"))
-        dt.Columns.Add("MITRString2", Type.GetType("System.String"))
-        dt.Columns.Add("MITRString3", Type.GetType("System.String"))
-        dt.Columns.Add("EmailSent", Type.GetType("System.String"))
+        dt.Columns.Add("MITRString1", GetType(String))
+        dt.Columns.Add("MITRString2", GetType(String))
+        dt.Columns.Add("MITRString3", GetType(String))
+        dt.Columns.Add("EmailSent", GetType(String))
 
         For MyCounter = 0 To dt.Rows.Count - 1
 
@@ -173,7 +157,7 @@ Public Class Form1
             System.Windows.Forms.Application.DoEvents()
 
 
-            Dim MitrLink As String = CreatedrariZaLink(CStr(dt.Rows(MyCounter).Item(0)), dt, CStr(sDeductorTAN), CStr(DrariZaString), TotalRows)
+            Dim MitrLink As String = CreatedrariZaLink(CStr(dt.Rows(MyCounter).Item(0)), dt, sDeductorTAN, DrariZaString, TotalRows)
 
 
             ' The link is split into 255-character pieces. A 600-character link gives characters
@@ -212,7 +196,7 @@ Public Class Form1
 
         Labelprogress.Text = ""
         ProgressBar1.Visible = False
-        MsgBox("Finished Importing " & CInt(dt.Rows.Count) & " rows. Please restart.", MsgBoxStyle.Information)
+        MsgBox("Finished Importing " & dt.Rows.Count & " rows. Please restart.", MsgBoxStyle.Information)
         Application.Restart()
 
     End Sub

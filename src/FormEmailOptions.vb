@@ -173,8 +173,7 @@ Public Class FormEmailOptions
             End If
 
             Dim attachmentname As String
-            attachmentname = AttachmentFile
-            Dim intBodyLength As String
+            Dim intBodyLength As Integer
             intBodyLength = omsg.HTMLBody.Length
             Dim atts As Outlook.Attachments
             Dim thisAttachment As Outlook.Attachment
@@ -253,27 +252,14 @@ Public Class FormEmailOptions
 
     'Returns true on successs and false on Failures
     Function sendSMTPMAil(ByVal FromEmail As String, ByVal FromEmailName As String, ByVal sendToEmail As String, ByVal sendToName As String, ByVal Subject As String, ByVal Body As String, Optional ByVal AttachmentFile As String = "", Optional ByVal SMTPServerString As String = "", Optional ByVal SMTPServerPort As String = "", Optional ByVal CCEmailID As String = "") As Boolean
-        Dim server As String
-        Dim sendTo As String
-        Dim name As String
-        Dim fName As String
-        Dim strErr As String
-        Dim BCCEmail As String
-
         Try
 
-            server = SMTPServerString
-            sendTo = sendToEmail
-            name = sendToName
-            fName = FromEmailName
-
-            BCCEmail = CCEmailID
-            Dim smtp As New SmtpClient(server)
-            Dim from As New MailAddress(FromEmail, fName)
-            Dim mailTo As New MailAddress(sendTo, name)
+            Dim smtp As New SmtpClient(SMTPServerString)
+            Dim from As New MailAddress(FromEmail, FromEmailName)
+            Dim mailTo As New MailAddress(sendToEmail, sendToName)
             Dim message As New MailMessage(from, mailTo)
-            If BCCEmail <> "" Then
-                message.Bcc.Add(BCCEmail)
+            If CCEmailID <> "" Then
+                message.Bcc.Add(CCEmailID)
             End If
 
             message.Subject = Subject
@@ -282,8 +268,7 @@ Public Class FormEmailOptions
 
             ' The body is sent as HTML so the link renders. Line breaks are turned into <br /> so
             ' the typed layout survives.
-            Dim str1 As String = Replace(Body, vbCrLf, "<br />")
-            message.Body = str1
+            message.Body = Replace(Body, vbCrLf, "<br />")
 
 
             ' An empty or non-numeric port makes CInt throw, and False is returned.
@@ -292,8 +277,7 @@ Public Class FormEmailOptions
             sendSMTPMAil = True
 
         Catch
-            strErr = Err.Description
-            gErrMail = strErr
+            gErrMail = Err.Description
             sendSMTPMAil = False
         End Try
 

@@ -140,7 +140,7 @@ Module ModuleMain
     Public Function GetOpenWhichFile(ByVal FileExtension() As String, Optional ByVal DefaultDirectory As String = "") As String
         Dim FileName As String
         Dim I As Integer
-        Dim FileFilter As Object = ""
+        Dim FileFilter As String = ""
         '*************For FileDialog
         With Form1.OpenFileDialog1
             FileName = ""
@@ -151,7 +151,7 @@ Module ModuleMain
                 If I > 1 Then
                     FileFilter += " | "
                 End If
-                FileFilter += FileExtension(I).ToString & " | " & FileExtension(I + 1).ToString
+                FileFilter += FileExtension(I) & " | " & FileExtension(I + 1)
             Next I
             If InStr(FileFilter, "tdb") > 0 Then
                 .InitialDirectory = gAppDataPath
@@ -210,7 +210,7 @@ Module ModuleMain
     Public Function GetFileSaveWhere(ByVal FileExtension() As String, Optional ByVal InitialDirectory As String = "", Optional ByVal FileNameinTextBox As String = "") As String
         Dim FileName As String
         Dim I As Integer
-        Dim FileFilter As Object = ""
+        Dim FileFilter As String = ""
         '*************For FileDialog
         With Form1.SaveFileDialog1
             FileName = ""
@@ -220,7 +220,7 @@ Module ModuleMain
                 If I > 1 Then
                     FileFilter += " | "
                 End If
-                FileFilter += FileExtension(I).ToString & " | " & FileExtension(I + 1).ToString
+                FileFilter += FileExtension(I) & " | " & FileExtension(I + 1)
             Next I
             .Filter = FileFilter
             If (.ShowDialog() = Windows.Forms.DialogResult.OK) Then
@@ -375,8 +375,6 @@ Module ModuleMain
             '*************************************
             ExecuteSQL = comm.ExecuteNonQuery()
         Catch exp As Exception
-            Dim ErrorText As String = "Error at ExecuteSQL: '" & vbCr & vbLf & _
-            "' ''Query: ['" & sSQL & "']"
             ExecuteSQL = 0
 
             MsgBox(exp.Message, MsgBoxStyle.Critical)
@@ -398,12 +396,9 @@ Module ModuleMain
             End If
             Return data
         Catch exp As Exception
-            Dim ErrorText As String = "Error at getdata: '" & vbCr & vbLf & vbCr & vbLf & _
-            "' 'Query: ['" & sSQL & "']"
-            Dim EmptyTable As New DataTable
             ' On failure the error is shown, and an empty table is returned.
             MsgBox(exp.Message, MsgBoxStyle.Critical)
-            Return EmptyTable
+            Return New DataTable
         End Try
     End Function
 
@@ -438,9 +433,9 @@ Module ModuleMain
         Loop
         MapOut.Close()
         '**************
-        Dim FromPart((EntryCount - 1) - 0) As String
-        Dim ToPart((EntryCount - 1) - 0) As String
-        For i As Integer = 0 To (EntryCount - 1)
+        Dim FromPart(EntryCount - 1) As String
+        Dim ToPart(EntryCount - 1) As String
+        For i As Integer = 0 To EntryCount - 1
             FromPart(i) = Split(Mapline(i), "=")(0)
             ' Every entry line must contain "=", or index 1 does not exist.
             ToPart(i) = Split(Mapline(i), "=")(1)
@@ -471,17 +466,17 @@ Module ModuleMain
                 ' Types come from DataTable_Deductee, so LoadDB must have run first.
                 tempDTable = DataTable_Deductee.Clone
         End Select
-        Dim DataTypes((UBound(ColumnNumbers)) - 0) As String
-        Dim DataSize((UBound(ColumnNumbers)) - 0) As String
+        Dim DataTypes(UBound(ColumnNumbers)) As String
+        Dim DataSize(UBound(ColumnNumbers)) As String
         Dim FoundType() As System.Data.DataRow
         Dim ColumnNames As String = ""
         For i = 0 To UBound(ColumnNumbers)
             ' ColumnNumbers are one-based positions, so "3" means the third column.
-            DataTypes(i) = tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).DataType.Name.ToString
+            DataTypes(i) = tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).DataType.Name
 
-            ColumnNames += tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).ColumnName.ToString & ","
+            ColumnNames += tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).ColumnName & ","
             FoundType = tempColumnSchema.Select("ColumnName ='" _
-                        & tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).ColumnName.ToString & "'")
+                        & tempDTable.Columns(CInt(ColumnNumbers(i)) - 1).ColumnName & "'")
             If FoundType.Length > 0 Then DataSize(i) = CStr(FoundType(0).Item("ColumnSize"))
         Next
         ColumnNames = Mid(ColumnNames, 1, ColumnNames.Length - 1)
@@ -506,7 +501,7 @@ Module ModuleMain
         Dim GivenValue As String = ""
         Dim ColumnNameArray() As String = Split(ColumnNames, ",")
         Try
-            Dim DataTypes((UBound(ColumnNumbers)) - 0) As String
+            Dim DataTypes(UBound(ColumnNumbers)) As String
             ' Only the part of the table name before "_" picks the target table. For example,
             ' "DB1_Import" maps to DB1.
             Dim TempTableName As String = Split(TargetTable.TableName, "_")(0)
@@ -521,7 +516,6 @@ Module ModuleMain
             Dim vals As String = ""
             Dim CVal As Date
             Dim Bval As Boolean
-            Dim IEVal As Int32
             For i = 0 To UBound(ColumnNumbers)
                 vals = ""
                 GivenValue = Trim(DTable.Rows(RowNumber)(CInt(ColumnNumbers(i)) - 1).ToString)
@@ -529,13 +523,13 @@ Module ModuleMain
                     ' A rate given as a fraction is turned into a percentage, so 0.05 becomes
                     ' "5.0000".
                     If Val(GivenValue) < 1 Then
-                        GivenValue = Format(Val(GivenValue) * 100, "0.0000").ToString
+                        GivenValue = Format(Val(GivenValue) * 100, "0.0000")
                     End If
                 End If
                 Select Case DataTypes(i)
                     Case "Double"
                         If GivenValue = "" Then GivenValue = "0"
-                        If GivenValue.ToString = "" Then
+                        If GivenValue = "" Then
                             vals += " " & 0 & ", "
                         Else
                             vals += " " & CDbl(GivenValue) & ", "
@@ -545,8 +539,8 @@ Module ModuleMain
                         If GivenValue = "" Then GivenValue = "0"
                         ' "Y" is accepted in any case, but "True" and "Yes" must match exactly.
                         ' Anything else, and an empty value, gives False.
-                        If GivenValue.ToString = "True" Or GivenValue.ToString = "1" Or
-                            GivenValue.ToString = "Yes" Or UCase(GivenValue.ToString) = "Y" Then
+                        If GivenValue = "True" Or GivenValue = "1" Or
+                            GivenValue = "Yes" Or UCase(GivenValue) = "Y" Then
                             Bval = True
                         Else
                             Bval = False
@@ -559,7 +553,7 @@ Module ModuleMain
 
                     Case "DateTime"
                         If GivenValue <> "" Then
-                            CVal = CDate(GivenValue.ToString)
+                            CVal = CDate(GivenValue)
                             vals += " #" & CVal & "#, "
                             DataRow(ColumnNameArray(i)) = CVal
                         Else
@@ -568,12 +562,12 @@ Module ModuleMain
 
                     Case "String"
                         If GivenValue = Nothing Then GivenValue = ""
-                        If GivenValue.ToString = "N" Then
+                        If GivenValue = "N" Then
                             vals += " 0, "
-                        ElseIf GivenValue.ToString = "Y" Then
+                        ElseIf GivenValue = "Y" Then
                             vals += " 1, "
                         Else
-                            vals += " '" & GivenValue.ToString & "', "
+                            vals += " '" & GivenValue & "', "
                         End If
                         ' Text longer than the column size is cut to fit rather than rejected.
                         DataRow(ColumnNameArray(i)) = Mid(GivenValue, 1, StoreDataSize(i))
@@ -581,7 +575,7 @@ Module ModuleMain
                         vals += " 0, "
                         DataRow(ColumnNameArray(i)) = DBNull.Value
                     Case Else
-                        vals += " '" & GivenValue.ToString & "', "
+                        vals += " '" & GivenValue & "', "
                         If GivenValue.Length > StoreDataSize(i) Then Throw New Exception("Check Length of Field. Max Length allowed is: " & StoreDataSize(i))
                         DataRow(ColumnNameArray(i)) = GivenValue
 
@@ -596,7 +590,7 @@ Module ModuleMain
         Catch ex As Exception
             ' The column letter comes from Chr(n + 64), so 1 gives A. Only columns A to Z map to a
             ' single letter.
-            MsgBox("Importing cannot continue. Please check Row " & RowNumber + 1 & " in Column [" & Chr(ColumnNumbers(i) + 64) & "] " & " - '" & ColumnNameArray(i) & "' with value " & GivenValue & " of your Excel Sheet" & Chr(13) & Chr(10) & "Error Type: " & ex.Message, MsgBoxStyle.Critical)
+            MsgBox("Importing cannot continue. Please check Row " & RowNumber + 1 & " in Column [" & Chr(ColumnNumbers(i) + 64) & "] " & " - '" & ColumnNameArray(i) & "' with value " & GivenValue & " of your Excel Sheet" & vbCrLf & "Error Type: " & ex.Message, MsgBoxStyle.Critical)
             TargetTable.RejectChanges()
             ' Callers must treat Nothing as a stop signal, because no row is built for a failed
             ' import.
@@ -607,10 +601,6 @@ Module ModuleMain
 
     Public Function CreatedrariZaLink(ByVal ID As String, ByVal ThisDataTable As DataTable, ByVal TAN As String, ByVal DeductorString As String, ByVal CountRow As String) As String
         Dim i As Integer = 0
-        Dim charChr As String = ""
-        Dim strCHR As String = ""
-        Dim fromHex64string As String = ""
-        Dim ssha As String = ""
         Dim LinkQuery As String = ""
         Dim LinkString As String = ""
         ' Quotes in ID are doubled so the value stays inside the filter literal. ID must match a
@@ -620,7 +610,6 @@ Module ModuleMain
         Dim Payload As String
         '***
         Dim bytes As Byte()
-        Dim byteCount As Int32
 
 
         ' Takes the first 61 columns in table order, each followed by "^". Reordering the columns
@@ -636,14 +625,12 @@ Module ModuleMain
         Payload += "ELINK-" & My.Application.Info.Version.ToString & "^" & DeductorTAN & "^" & CountRow & "^"
         '****************************
 
-        byteCount = Len(Payload)
-        ReDim bytes(byteCount)
         ' ASCII encoding turns every non-ASCII character into "?" before the Base64 step.
         bytes = System.Text.Encoding.ASCII.GetBytes(Payload)
         LinkQuery = "?RID=" & Trim(TAN) & "&Input=" & Convert.ToBase64String(bytes)
         LinkString = "https://drariZa.example/Form16.htm" & LinkQuery
 
-        Return (LinkString)
+        Return LinkString
     End Function
 
 End Module
