@@ -77,9 +77,9 @@ Public Class FormEmailOptions
                         ' The link is the three MITRString columns joined in order and quoted
                         ' inside href. Replace is case-sensitive, so the body must contain
                         ' "<Employee Name>" and "<drariZaLink>" exactly.
-                        Dim strtest As String = "<a href=" & """" & DataTable_Deductee.Rows(counter).Item("MITRString1").ToString & DataTable_Deductee.Rows(counter).Item("MITRString2").ToString & DataTable_Deductee.Rows(counter).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
+                        Dim LinkAnchor As String = "<a href=" & """" & DataTable_Deductee.Rows(counter).Item("MITRString1").ToString & DataTable_Deductee.Rows(counter).Item("MITRString2").ToString & DataTable_Deductee.Rows(counter).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
                         sBody = Replace(Trim(TxtEmailBody.Text), "<Employee Name>", DataTable_Deductee.Rows(counter).Item("Full_Name").ToString)
-                        sBody = Replace(sBody, "<drariZaLink>", strtest)
+                        sBody = Replace(sBody, "<drariZaLink>", LinkAnchor)
 
                         If CheckBoxLive.Checked = True Then
                             ' Email_Sent is cleared only on a row that is sent live, and only a
@@ -217,9 +217,9 @@ Public Class FormEmailOptions
         ' nothing is sent and the message below says so.
         Do While count < DataTable_Deductee.Rows.Count
             If DataTable_Deductee.Rows(count).Item("Email_Address").ToString <> "" Then
-                Dim strtest As String = "<a href=" & """" & DataTable_Deductee.Rows(0).Item("MITRString1").ToString & DataTable_Deductee.Rows(0).Item("MITRString2").ToString & DataTable_Deductee.Rows(0).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
+                Dim LinkAnchor As String = "<a href=" & """" & DataTable_Deductee.Rows(0).Item("MITRString1").ToString & DataTable_Deductee.Rows(0).Item("MITRString2").ToString & DataTable_Deductee.Rows(0).Item("MITRString3").ToString & """" & ">Click here to File your Income-tax return</a>"
                 sBody = Replace(Trim(TxtEmailBody.Text), "<Employee Name>", DataTable_Deductee.Rows(0).Item("Full_Name").ToString)
-                sBody = Replace(sBody, "<drariZaLink>", strtest)
+                sBody = Replace(sBody, "<drariZaLink>", LinkAnchor)
 
                 If (cbMSOutlook.Checked = False) Then
                     If Me.CheckBoxSMTPServerCredentials.Checked = False Then
